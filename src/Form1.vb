@@ -127,11 +127,9 @@ Public Class Form1
     Dim bmp(23) As Bitmap
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
         Try
-            If e.Button = MouseButtons.Right Then
-                ContextMenuStripPict.Show(pict(currentpict), e.X, e.Y)
-                Exit Sub
-            End If
-            If currentpict = -1 Then Exit Sub
+            ' A right click is handled when the button comes up, in PictureBox2_MouseUp.
+            If e.Button = MouseButtons.Right Then Exit Sub
+            selectpict(sender)
             dragstart.X = e.X
             dragstart.Y = e.Y
             dragPict = True
@@ -139,27 +137,33 @@ Public Class Form1
             ' can erase.
             startpoint = pict(currentpict).PointToScreen(New Point(e.X, e.Y))
             endpoint = pict(currentpict).PointToScreen(New Point(e.X, e.Y))
-            ' The old selection's border is cleared before currentpict is reassigned from sender.
-            ' The other way round, the newly clicked picture would lose its outline.
-            pict(currentpict).BorderStyle = BorderStyle.None
-            If currenttxt <> -1 Then txt(currenttxt).BorderStyle = BorderStyle.None
-            currentpict = Array.IndexOf(pict, sender)
-            pict(currentpict).BringToFront()
-            pict(currentpict).BorderStyle = BorderStyle.FixedSingle
-            drag_horizontal = False
-            drag_vertical = False
-            MoverHorizontal.Left = pict(currentpict).Left + pict(currentpict).Width + PictureBox1.Left
-            MoverHorizontal.Top = pict(currentpict).Top + (pict(currentpict).Height / 2) + PictureBox1.Top
-            MoverVertical.Left = pict(currentpict).Left + (pict(currentpict).Width / 2) + PictureBox1.Left
-            MoverVertical.Top = pict(currentpict).Top + pict(currentpict).Height + PictureBox1.Top
-            MoverHorizontal.Visible = True
-            MoverVertical.Visible = True
-            ' Each click raises the counter, so this picture gets the highest stacking value and
-            ' is drawn last when saving.
-            stackcounter += 1
-            pict_stacking(currentpict) = stackcounter
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Makes the clicked picture the current one, with its outline, handles and stacking.
+    ''' </summary>
+    Private Sub selectpict(ByVal sender As Object)
+        ' The old selection's border is cleared before currentpict is reassigned from sender.
+        ' The other way round, the newly clicked picture would lose its outline.
+        If currentpict <> -1 Then pict(currentpict).BorderStyle = BorderStyle.None
+        If currenttxt <> -1 Then txt(currenttxt).BorderStyle = BorderStyle.None
+        currentpict = Array.IndexOf(pict, sender)
+        pict(currentpict).BringToFront()
+        pict(currentpict).BorderStyle = BorderStyle.FixedSingle
+        drag_horizontal = False
+        drag_vertical = False
+        MoverHorizontal.Left = pict(currentpict).Left + pict(currentpict).Width + PictureBox1.Left
+        MoverHorizontal.Top = pict(currentpict).Top + (pict(currentpict).Height / 2) + PictureBox1.Top
+        MoverVertical.Left = pict(currentpict).Left + (pict(currentpict).Width / 2) + PictureBox1.Left
+        MoverVertical.Top = pict(currentpict).Top + pict(currentpict).Height + PictureBox1.Top
+        MoverHorizontal.Visible = True
+        MoverVertical.Visible = True
+        ' Each click raises the counter, so this picture gets the highest stacking value and
+        ' is drawn last when saving.
+        stackcounter += 1
+        pict_stacking(currentpict) = stackcounter
     End Sub
 
     Dim dragPict As Boolean = False
@@ -219,6 +223,15 @@ Public Class Form1
 
     Private Sub PictureBox2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
         Try
+            ' A right click makes the clicked picture current, then opens the menu on it, so its
+            ' items act on that picture. Both wait for the button to come up: under Mono a new
+            ' outline remakes the box's window, and a menu opened while the button is down gets
+            ' no clicks.
+            If e.Button = MouseButtons.Right Then
+                selectpict(sender)
+                ContextMenuStripPict.Show(pict(currentpict), e.X, e.Y)
+                Exit Sub
+            End If
             ' The cross cursor marks crop or red-eye selection mode. Both menu items set it and
             ' this handler always resets it to the hand cursor.
             If pict(currentpict).Cursor = Cursors.Cross Then
@@ -597,25 +610,29 @@ Public Class Form1
     Dim dragText As Boolean = False
     Private Sub PictureBox3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
         Try
-            If e.Button = MouseButtons.Right Then
-                ContextMenuStripText.Show(txt(currenttxt), e.X, e.Y)
-                Exit Sub
-            End If
-            If currenttxt = -1 Then Exit Sub
+            ' A right click is handled when the button comes up, in PictureBox3_MouseUp.
+            If e.Button = MouseButtons.Right Then Exit Sub
             dragstart.X = e.X
             dragstart.Y = e.Y
             dragText = True
-            txt(currenttxt).BorderStyle = BorderStyle.None
-            If currentpict <> -1 Then pict(currentpict).BorderStyle = BorderStyle.None
-            currenttxt = Array.IndexOf(txt, sender)
-            txt(currenttxt).BringToFront()
-            txt(currenttxt).BorderStyle = BorderStyle.FixedSingle
-            stackcounter += 1
-            text_stacking(currenttxt) = stackcounter
-            MoverHorizontal.Visible = False
-            MoverVertical.Visible = False
+            selecttext(sender)
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Makes the clicked text the current one, with its outline and stacking.
+    ''' </summary>
+    Private Sub selecttext(ByVal sender As Object)
+        If currenttxt <> -1 Then txt(currenttxt).BorderStyle = BorderStyle.None
+        If currentpict <> -1 Then pict(currentpict).BorderStyle = BorderStyle.None
+        currenttxt = Array.IndexOf(txt, sender)
+        txt(currenttxt).BringToFront()
+        txt(currenttxt).BorderStyle = BorderStyle.FixedSingle
+        stackcounter += 1
+        text_stacking(currenttxt) = stackcounter
+        MoverHorizontal.Visible = False
+        MoverVertical.Visible = False
     End Sub
 
     Private Sub PictureBox3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseMove
@@ -632,6 +649,11 @@ Public Class Form1
 
     Private Sub PictureBox3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseUp
         dragText = False
+        ' As for pictures, a right click makes the text current, then opens the menu on it.
+        If e.Button = MouseButtons.Right Then
+            selecttext(sender)
+            ContextMenuStripText.Show(txt(currenttxt), e.X, e.Y)
+        End If
     End Sub
 
     Private Sub ButtonAddText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddText.Click
@@ -660,7 +682,7 @@ Public Class Form1
                 pict_framecolor(currentpict) = Nothing
                 pict_framethickness(currentpict) = Nothing
                 pict_file(currentpict) = ""
-                ' -1 makes the mouse handlers ignore events until another object is selected.
+                ' -1: no picture is current until a click on one makes it current again.
                 currentpict = -1
             End If
         Catch ex As Exception
