@@ -517,7 +517,9 @@ Public Class Form1
                     If size.Height < 24 Then
                         size.Height = 24
                     End If
-                    bmp(txtnr) = New Bitmap(size.Width, size.Height, Drawing.Imaging.PixelFormat.Format24bppRgb)
+                    ' 32 bits, not 24: Mono's libgdiplus leaves a 24-bit image blank when the box
+                    ' is drawn again after its outline changes.
+                    bmp(txtnr) = New Bitmap(size.Width, size.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
                     gr = Graphics.FromImage(bmp(txtnr))
                     ' Yellow marks text objects on screen only; save draws text on white.
                     gr.Clear(Color.Yellow)
@@ -571,6 +573,11 @@ Public Class Form1
     Public Sub rotate(ByVal rotation As Integer)
         Try
             Dim temp As Integer
+            ' Mono's libgdiplus crashes when it turns a 24-bit bitmap that it has already drawn, so
+            ' a fresh copy with the same resolution is turned instead.
+            Dim copy As New Bitmap(pict(currentpict).Image)
+            copy.SetResolution(pict(currentpict).Image.HorizontalResolution, pict(currentpict).Image.VerticalResolution)
+            pict(currentpict).Image = copy
             Select Case rotation
                 Case 90
                     pict(currentpict).Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -615,7 +622,11 @@ Public Class Form1
             dragstart.X = e.X
             dragstart.Y = e.Y
             dragText = True
+            ' Under Mono a new border remakes the box's window, and the capture of the button held
+            ' down would stay with the old window, so the text would not follow the mouse.
+            sender.Capture = False
             selecttext(sender)
+            sender.Capture = True
         Catch ex As Exception
         End Try
     End Sub
