@@ -16,9 +16,8 @@ Public Class FormDisappearing
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' 50 steps of 2 percent, so at 100 ms a step the hint fades out in 5 seconds.
         Me.Opacity -= 0.02
-        If Me.Opacity <= 0.02 Then
-            Timer1.Stop()
-            Me.Close()
-        End If
+        ' The timer goes on until the window is gone: under Mono, Close does nothing while a
+        ' modal dialog is open, so the next tick tries again.
+        If Me.Opacity <= 0.02 Then Me.Close()
     End Sub
 End Class

@@ -36,7 +36,11 @@ Public Class JobTests
             Assert.True(p.Form.MoverHorizontal.Visible And p.Form.MoverVertical.Visible)
             Dim hint = Application.OpenForms.OfType(Of FormDisappearing)().Single()
             Assert.True(hint.Visible)
-            Page.Pump(6000)
+            ' It fades out in about 5 seconds; a slow machine gets up to 20.
+            Dim until = DateTime.Now.AddSeconds(20)
+            Do While hint.Visible And DateTime.Now < until
+                Page.Pump(100)
+            Loop
             Assert.Empty(Application.OpenForms.OfType(Of FormDisappearing)())
         End Using
     End Sub

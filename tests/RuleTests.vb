@@ -49,6 +49,24 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub TheHintGoesAwayAfterAMessageBoxOpenWhileItFaded()
+        Using p As New Page
+            p.AddPicture(RedBlue)
+            Dim hint = Application.OpenForms.OfType(Of FormDisappearing)().Single()
+            p.Answer(Sub(f)
+                         Page.Pump(6000)
+                         Page.Click(f, "OK")
+                     End Sub)
+            p.Form.AboutToolStripMenuItem.PerformClick()
+            Dim until = DateTime.Now.AddSeconds(5)
+            Do While hint.Visible And DateTime.Now < until
+                Page.Pump(100)
+            Loop
+            Assert.False(hint.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RotateSwapsTheBoxInvertsTheRatioAndWrapsTheAngle()
         Using p As New Page
             Dim pic = p.AddPicture(RedBlue)
