@@ -313,7 +313,7 @@ Public Class JobTests
         Using p As New Page
             p.Form.AboutToolStripMenuItem.PerformClick()
             Dim message = p.Messages.Single()
-            Assert.Contains("Obvodor Photo Album" & vbCrLf & "Version 1.0", message)
+            Assert.Contains("Obvodor Photo Album" & vbCrLf & "Version 1.0.0" & vbCrLf, message)
             Assert.Contains("Copyright 2007-2008", message)
         End Using
     End Sub
