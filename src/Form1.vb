@@ -142,16 +142,16 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Makes the clicked picture the current one, with its outline, handles and stacking.
+    ''' Makes the clicked picture the current one, with its handles and stacking. It gets its
+    ''' outline in PictureBox2_MouseUp: under Mono a new border remakes the box's window, which
+    ''' loses the mouse button held down on it.
     ''' </summary>
     Private Sub selectpict(ByVal sender As Object)
         ' The old selection's border is cleared before currentpict is reassigned from sender.
-        ' The other way round, the newly clicked picture would lose its outline.
-        If currentpict <> -1 Then pict(currentpict).BorderStyle = BorderStyle.None
+        If currentpict <> -1 AndAlso pict(currentpict) IsNot sender Then pict(currentpict).BorderStyle = BorderStyle.None
         If currenttxt <> -1 Then txt(currenttxt).BorderStyle = BorderStyle.None
         currentpict = Array.IndexOf(pict, sender)
         pict(currentpict).BringToFront()
-        pict(currentpict).BorderStyle = BorderStyle.FixedSingle
         drag_horizontal = False
         drag_vertical = False
         MoverHorizontal.Left = pict(currentpict).Left + pict(currentpict).Width + PictureBox1.Left
@@ -223,12 +223,13 @@ Public Class Form1
 
     Private Sub PictureBox2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
         Try
-            ' A right click makes the clicked picture current, then opens the menu on it, so its
-            ' items act on that picture. Both wait for the button to come up: under Mono a new
-            ' outline remakes the box's window, and a menu opened while the button is down gets
-            ' no clicks.
+            ' A right click makes the clicked picture current once the button is up. Either click
+            ' outlines it now (see selectpict), and a right click then opens the menu on it, so
+            ' its items act on that picture. A menu opened before the outline would be closed by
+            ' it under Mono.
+            If e.Button = MouseButtons.Right Then selectpict(sender)
+            pict(currentpict).BorderStyle = BorderStyle.FixedSingle
             If e.Button = MouseButtons.Right Then
-                selectpict(sender)
                 ContextMenuStripPict.Show(pict(currentpict), e.X, e.Y)
                 Exit Sub
             End If
@@ -622,24 +623,20 @@ Public Class Form1
             dragstart.X = e.X
             dragstart.Y = e.Y
             dragText = True
-            ' Under Mono a new border remakes the box's window, and the capture of the button held
-            ' down would stay with the old window, so the text would not follow the mouse.
-            sender.Capture = False
             selecttext(sender)
-            sender.Capture = True
         Catch ex As Exception
         End Try
     End Sub
 
     ''' <summary>
-    ''' Makes the clicked text the current one, with its outline and stacking.
+    ''' Makes the clicked text the current one, with its stacking. As for pictures, it gets its
+    ''' outline in PictureBox3_MouseUp.
     ''' </summary>
     Private Sub selecttext(ByVal sender As Object)
-        If currenttxt <> -1 Then txt(currenttxt).BorderStyle = BorderStyle.None
+        If currenttxt <> -1 AndAlso txt(currenttxt) IsNot sender Then txt(currenttxt).BorderStyle = BorderStyle.None
         If currentpict <> -1 Then pict(currentpict).BorderStyle = BorderStyle.None
         currenttxt = Array.IndexOf(txt, sender)
         txt(currenttxt).BringToFront()
-        txt(currenttxt).BorderStyle = BorderStyle.FixedSingle
         stackcounter += 1
         text_stacking(currenttxt) = stackcounter
         MoverHorizontal.Visible = False
@@ -660,11 +657,11 @@ Public Class Form1
 
     Private Sub PictureBox3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseUp
         dragText = False
-        ' As for pictures, a right click makes the text current, then opens the menu on it.
-        If e.Button = MouseButtons.Right Then
-            selecttext(sender)
-            ContextMenuStripText.Show(txt(currenttxt), e.X, e.Y)
-        End If
+        ' As for pictures, a right click makes the text current, either click outlines it, and a
+        ' right click then opens the menu on it.
+        If e.Button = MouseButtons.Right Then selecttext(sender)
+        txt(currenttxt).BorderStyle = BorderStyle.FixedSingle
+        If e.Button = MouseButtons.Right Then ContextMenuStripText.Show(txt(currenttxt), e.X, e.Y)
     End Sub
 
     Private Sub ButtonAddText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddText.Click
