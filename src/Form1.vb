@@ -382,7 +382,13 @@ Public Class Form1
                 fname = pict_file(pictnr)
             End If
             Try
-                pict(pictnr).Image = System.Drawing.Image.FromFile(fname)
+                ' For Mono: a 32-bit copy, as libgdiplus leaves a 24-bit image at its own size blank,
+                ' at 96 dpi where the file records no resolution, which libgdiplus reads as 0.
+                Using loaded As Image = System.Drawing.Image.FromFile(fname)
+                    Dim copy As New Bitmap(loaded)
+                    copy.SetResolution(If(loaded.HorizontalResolution = 0, 96, loaded.HorizontalResolution), If(loaded.VerticalResolution = 0, 96, loaded.VerticalResolution))
+                    pict(pictnr).Image = copy
+                End Using
             Catch ex As Exception
                 MessageBox.Show("Invalid file.", "Add Picture", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -574,11 +580,6 @@ Public Class Form1
     Public Sub rotate(ByVal rotation As Integer)
         Try
             Dim temp As Integer
-            ' Mono's libgdiplus crashes when it turns a 24-bit bitmap that it has already drawn, so
-            ' a fresh copy with the same resolution is turned instead.
-            Dim copy As New Bitmap(pict(currentpict).Image)
-            copy.SetResolution(pict(currentpict).Image.HorizontalResolution, pict(currentpict).Image.VerticalResolution)
-            pict(currentpict).Image = copy
             Select Case rotation
                 Case 90
                     pict(currentpict).Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -752,7 +753,8 @@ Public Class Form1
             rect.Y = rect.Y * pict(currentpict).Image.Height / pict(currentpict).Height
             rect.Width = rect.Width * pict(currentpict).Image.Width / pict(currentpict).Width
             rect.Height = rect.Height * pict(currentpict).Image.Height / pict(currentpict).Height
-            bitpict = New Bitmap(rect.Width, rect.Height, Drawing.Imaging.PixelFormat.Format24bppRgb)
+            ' 32 bits for Mono, as in openimage.
+            bitpict = New Bitmap(rect.Width, rect.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
             bitpict.SetResolution(xvalue, yvalue)
             gr = Graphics.FromImage(bitpict)
             gr.Clear(Color.White)
@@ -1019,10 +1021,10 @@ Public Class Form1
         Dim yvalleycounter As Integer = 0
         Dim yratio As Single
         Try
-            ' GetPixel and SetPixel work on this 24-bit copy, not on the loaded image. Setting the
-            ' resolution before drawing makes DrawImage copy pixel for pixel, because it scales by
-            ' dpi.
-            bmp = New Bitmap(pict(currentpict).Image.Width, pict(currentpict).Image.Height, Drawing.Imaging.PixelFormat.Format24bppRgb)
+            ' GetPixel and SetPixel work on this 32-bit copy (for Mono, as in openimage), not on
+            ' the loaded image. Setting the resolution before drawing makes DrawImage copy pixel
+            ' for pixel, because it scales by dpi.
+            bmp = New Bitmap(pict(currentpict).Image.Width, pict(currentpict).Image.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
             bmp.SetResolution(xvalue, yvalue)
             Dim gr As Graphics = Graphics.FromImage(bmp)
             gr.Clear(Color.White)

@@ -121,10 +121,12 @@ Friend Class Page
             b.Save(ms, Imaging.ImageFormat.Jpeg)
             Dim bytes = ms.ToArray()
             ' Mono's encoder leaves the JFIF density unset (units 0, 1:1), so the dots per inch
-            ' are written into the header here.
-            bytes(13) = 1
-            bytes(14) = CByte(dpi >> 8) : bytes(15) = CByte(dpi And 255)
-            bytes(16) = bytes(14) : bytes(17) = bytes(15)
+            ' are written into the header here; dpi 0 leaves the file recording none.
+            If dpi > 0 Then
+                bytes(13) = 1
+                bytes(14) = CByte(dpi >> 8) : bytes(15) = CByte(dpi And 255)
+                bytes(16) = bytes(14) : bytes(17) = bytes(15)
+            End If
             File.WriteAllBytes(path, bytes)
         End Using
         Return path

@@ -25,6 +25,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub OpenImageTakesAFileThatRecordsNoResolutionAs96Dpi()
+        Using p As New Page
+            ' 192 x 96 pixels at 96 dpi are 2 x 1 inches.
+            Dim pic = Load(p, 0, Page.Jpeg(192, 96, 0, Color.Red, Color.Blue))
+            Assert.Equal(New Size(200, 100), pic.Size)
+            Assert.Empty(p.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OpenImageRefusesThe25thPicture()
         Using p As New Page
             For nr = 0 To 23
