@@ -1050,8 +1050,8 @@ Public Class Form1
         End Try
 
         Try
-            For y As Integer = rect.Y * percresolution To (rect.Y + rect.Height - 1) * percresolution
-                ' The row position is turned into an index 0 to 100 into valley. The top and
+            For y As Integer = CInt(rect.Y * percresolution) To CInt(rect.Y * percresolution) + maxred
+                ' The maxred + 1 rows are turned into an index 0 to 100 into valley. The top and
                 ' bottom rows get a large inset and the middle rows almost none, so the area that
                 ' is recolored is roughly round instead of the full rectangle.
                 yratio = yvalleycounter / maxred * 100

@@ -158,6 +158,19 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub RedEyeKeepsItsRowsWithinTheProfileAtAFractionalScale()
+        Using p As New Page
+            ' 400 x 300 pixels at 72 dpi are shown at 556 x 417: the two ends of the selection's
+            ' rows round apart from its height.
+            Dim pic = p.AddPicture(Page.Jpeg(400, 300, 72, Color.Red, Color.Red))
+            p.Form.redeye(New Rectangle(120, 191, 35, 35))
+            Assert.Empty(p.Messages)
+            Dim eye = Page.PixelOf(pic, 99, 150)
+            Assert.Equal(eye.G, eye.R)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SaveDrawsTheA4PageLastClickedOnTopAndTextOnWhite()
         Using p As New Page
             p.Form.RadioButtonA4.Checked = True
