@@ -580,6 +580,11 @@ Public Class Form1
     Public Sub rotate(ByVal rotation As Integer)
         Try
             Dim temp As Integer
+            ' Mono's libgdiplus crashes when it turns an RGB bitmap without alpha, such as Crop and
+            ' Red Eye Removal make, so a fresh 32-bit ARGB copy with the same resolution is turned.
+            Dim copy As New Bitmap(pict(currentpict).Image)
+            copy.SetResolution(pict(currentpict).Image.HorizontalResolution, pict(currentpict).Image.VerticalResolution)
+            pict(currentpict).Image = copy
             Select Case rotation
                 Case 90
                     pict(currentpict).Image.RotateFlip(RotateFlipType.Rotate90FlipNone)

@@ -93,6 +93,22 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub RotateTurnsAPictureAfterCropAndAfterRedEye()
+        Using p As New Page
+            Dim pic = p.AddPicture(RedBlue)
+            p.Form.crop(New Rectangle(0, 0, 60, 40))
+            p.Form.rotate(90)
+            Assert.Equal(New Size(40, 60), pic.Size)
+            Assert.Equal(New Size(120, 180), pic.Image.Size)
+            p.Form.redeye(New Rectangle(5, 5, 20, 20))
+            p.Form.rotate(90)
+            Assert.Equal(New Size(60, 40), pic.Size)
+            Assert.Equal(New Size(180, 120), pic.Image.Size)
+            Assert.Empty(p.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CropScalesTheSelectionToImagePixelsAndShowsThePhysicalSize()
         Using p As New Page
             Dim pic = p.AddPicture(RedBlue)
