@@ -820,7 +820,7 @@ Public Class Form1
     End Sub
     Public Sub dostacking()
         Try
-            Array.Clear(stacking, 0, 48)
+            Array.Clear(stacking, 0, 49)
             Application.DoEvents()
             Dim counter As Integer = 0
             For nr As Integer = 0 To 23
@@ -971,7 +971,7 @@ Public Class Form1
                 Array.Clear(pict_file, 0, 24)
                 Array.Clear(pict_framecolor, 0, 24)
                 Array.Clear(pict_framethickness, 0, 24)
-                Array.Clear(stacking, 0, 48)
+                Array.Clear(stacking, 0, 49)
                 ' Resetting to 100000 keeps the six-digit stacking prefix that save depends on.
                 stackcounter = 100000
                 MoverHorizontal.Visible = False

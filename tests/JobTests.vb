@@ -261,6 +261,15 @@ Public Class JobTests
                 Assert.True(Page.Near(saved.GetPixel(890, 590), Color.Blue))
                 Assert.True(Page.Near(saved.GetPixel(290, 290), Color.White))
             End Using
+            ' A removed picture is gone from the next save too.
+            p.AnswerButton("Yes")
+            p.Form.ToolStripMenuItemRemove.PerformClick()
+            file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".jpg")
+            p.AnswerFile(file)
+            p.Form.ButtonSave.PerformClick()
+            Using saved As New Bitmap(file)
+                Assert.True(Page.Near(saved.GetPixel(310, 310), Color.White))
+            End Using
         End Using
     End Sub
 
