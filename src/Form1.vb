@@ -298,7 +298,7 @@ Public Class Form1
                     ' 300.
                     pict(currentpict).Height = pict(currentpict).Width * pict_xyratio(currentpict)
                     MoverVertical.Top = pict(currentpict).Top + pict(currentpict).Height + PictureBox1.Top
-                    MoverVertical.Left = pict(currentpict).Width / 2
+                    MoverVertical.Left = pict(currentpict).Left + (pict(currentpict).Width / 2) + PictureBox1.Left
                     ToolStripStatusLabelXY.Text = "Size: " & Format(pict(currentpict).Width / 100, "0.000") & " x " & Format(pict(currentpict).Height / 100, "0.000") & " Inches"
                 End If
             End If
@@ -317,7 +317,7 @@ Public Class Form1
                     ' 0.75 and height 300 give width 400.
                     pict(currentpict).Width = pict(currentpict).Height / pict_xyratio(currentpict)
                     MoverHorizontal.Left = pict(currentpict).Left + pict(currentpict).Width + PictureBox1.Left
-                    MoverHorizontal.Top = pict(currentpict).Height / 2
+                    MoverHorizontal.Top = pict(currentpict).Top + (pict(currentpict).Height / 2) + PictureBox1.Top
                     ToolStripStatusLabelXY.Text = "Size: " & Format(pict(currentpict).Width / 100, "0.000") & " x " & Format(pict(currentpict).Height / 100, "0.000") & " Inches"
                 End If
             End If
@@ -527,6 +527,7 @@ Public Class Form1
                     ' 32 bits, not 24: Mono's libgdiplus leaves a 24-bit image blank when the box
                     ' is drawn again after its outline changes.
                     bmp(txtnr) = New Bitmap(size.Width, size.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
+                    gr.Dispose()
                     gr = Graphics.FromImage(bmp(txtnr))
                     ' Yellow marks text objects on screen only; save draws text on white.
                     gr.Clear(Color.Yellow)
@@ -1034,6 +1035,7 @@ Public Class Form1
             Dim gr As Graphics = Graphics.FromImage(bmp)
             gr.Clear(Color.White)
             gr.DrawImage(pict(currentpict).Image, 0, 0)
+            gr.Dispose()
             'smooth the curve
             For i As Single = 1 To 50
                 ' Builds a U-shaped profile from a quarter circle of radius 50. The values are
