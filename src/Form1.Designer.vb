@@ -21,7 +21,7 @@ Partial Class Form1
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
-        Me.ButtonAddFrame = New System.Windows.Forms.Button
+        Me.ButtonAddPicture = New System.Windows.Forms.Button
         Me.ButtonAddText = New System.Windows.Forms.Button
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.PictureBox3 = New System.Windows.Forms.PictureBox
@@ -81,17 +81,17 @@ Partial Class Form1
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'ButtonAddFrame
+        'ButtonAddPicture
         '
-        Me.ButtonAddFrame.Image = CType(resources.GetObject("ButtonAddFrame.Image"), System.Drawing.Image)
-        Me.ButtonAddFrame.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.ButtonAddFrame.Location = New System.Drawing.Point(11, 138)
-        Me.ButtonAddFrame.Name = "ButtonAddFrame"
-        Me.ButtonAddFrame.Size = New System.Drawing.Size(103, 48)
-        Me.ButtonAddFrame.TabIndex = 1
-        Me.ButtonAddFrame.Text = "Add Picture"
-        Me.ToolTip1.SetToolTip(Me.ButtonAddFrame, "Add a Picture.")
-        Me.ButtonAddFrame.UseVisualStyleBackColor = True
+        Me.ButtonAddPicture.Image = CType(resources.GetObject("ButtonAddPicture.Image"), System.Drawing.Image)
+        Me.ButtonAddPicture.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ButtonAddPicture.Location = New System.Drawing.Point(11, 138)
+        Me.ButtonAddPicture.Name = "ButtonAddPicture"
+        Me.ButtonAddPicture.Size = New System.Drawing.Size(103, 48)
+        Me.ButtonAddPicture.TabIndex = 1
+        Me.ButtonAddPicture.Text = "Add Picture"
+        Me.ToolTip1.SetToolTip(Me.ButtonAddPicture, "Add a Picture.")
+        Me.ButtonAddPicture.UseVisualStyleBackColor = True
         '
         'ButtonAddText
         '
@@ -450,7 +450,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.ButtonAddText)
-        Me.Controls.Add(Me.ButtonAddFrame)
+        Me.Controls.Add(Me.ButtonAddPicture)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MainMenuStrip = Me.MenuStrip1
         Me.MaximizeBox = False
@@ -474,7 +474,7 @@ Partial Class Form1
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents ButtonAddFrame As System.Windows.Forms.Button
+    Friend WithEvents ButtonAddPicture As System.Windows.Forms.Button
     Friend WithEvents ButtonAddText As System.Windows.Forms.Button
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox

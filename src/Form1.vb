@@ -265,7 +265,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub ButtonAddFrame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddFrame.Click
+    Private Sub ButtonAddPicture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddPicture.Click
         openimage(-1, True)
     End Sub
 

@@ -135,7 +135,7 @@ Friend Class Page
     ''' <summary>Places a picture through Add Picture and its open dialog.</summary>
     Public Function AddPicture(ByVal path As String) As PictureBox
         AnswerFile(path)
-        Form.ButtonAddFrame.PerformClick()
+        Form.ButtonAddPicture.PerformClick()
         Return Pict(currentpict)
     End Function
 

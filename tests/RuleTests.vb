@@ -40,7 +40,7 @@ Public Class RuleTests
             For nr = 0 To 23
                 Load(p, nr, RedBlue)
             Next
-            p.Form.ButtonAddFrame.PerformClick()
+            p.Form.ButtonAddPicture.PerformClick()
             Assert.Equal({"Add Picture: Only 24 pictures can be added."}, p.Messages)
         End Using
     End Sub
@@ -51,7 +51,7 @@ Public Class RuleTests
             Dim file = Path.Combine(Page.Folder, "broken.jpeg")
             IO.File.WriteAllText(file, "not a picture")
             p.AnswerFile(file)
-            p.Form.ButtonAddFrame.PerformClick()
+            p.Form.ButtonAddPicture.PerformClick()
             Assert.Equal({"Add Picture: Invalid file."}, p.Messages)
             Assert.False(p.Pict(0).Visible)
             Assert.Equal(-1, currentpict)
