@@ -350,7 +350,7 @@ Public Class Form1
 
     Public Sub openimage(ByVal pictnr As Integer, ByVal newpict As Boolean)
         Try
-            Dim nrimage As Integer
+            Dim pictwidth, pictheight As Integer
             Dim nrfound As Integer
             Dim found As Boolean = False
             ' A slot is free when its PictureBox is hidden, so Visible is the only record of which
@@ -395,30 +395,29 @@ Public Class Form1
             End Try
             ' On-screen size is 100 pixels per inch of the image's physical size. Example: 3000 x
             ' 2000 pixels at 300 dpi gives 1000 x 667.
-            nrimage = pict(pictnr).Image.Width / pict(pictnr).Image.HorizontalResolution * 100
-            nrfound = pict(pictnr).Image.Height / pict(pictnr).Image.VerticalResolution * 100
+            pictwidth = pict(pictnr).Image.Width / pict(pictnr).Image.HorizontalResolution * 100
+            pictheight = pict(pictnr).Image.Height / pict(pictnr).Image.VerticalResolution * 100
             Dim xratio, yratio As Single
-            xratio = nrimage / PictureBox1.Width
-            yratio = nrfound / PictureBox1.Height
+            xratio = pictwidth / PictureBox1.Width
+            yratio = pictheight / PictureBox1.Height
             ' If either side would exceed 90% of the page, both sides are scaled by the same
             ' factor. Example: 1000 wide on an 800 page gives ratio 1.25, so the size becomes 720
             ' x 480.
             If xratio > 0.9 Or yratio > 0.9 Then
                 Dim ratio As Single = Math.Max(xratio, yratio)
-                nrimage = nrimage / ratio * 0.9
-                nrfound = nrfound / ratio * 0.9
+                pictwidth = pictwidth / ratio * 0.9
+                pictheight = pictheight / ratio * 0.9
             End If
             If newpict = True Then
                 pict(pictnr).Left = 8 - PictureBox1.Left
                 pict(pictnr).Top = 8 - PictureBox1.Top
             End If
-            pict(pictnr).Width = nrimage
-            pict(pictnr).Height = nrfound
+            pict(pictnr).Width = pictwidth
+            pict(pictnr).Height = pictheight
             pict(pictnr).SizeMode = PictureBoxSizeMode.StretchImage
             pict(pictnr).Visible = True
-            found = True
             ' Height divided by width. Both resize handles use it to keep the aspect ratio.
-            pict_xyratio(pictnr) = nrfound / nrimage
+            pict_xyratio(pictnr) = pictheight / pictwidth
             pict_file(pictnr) = fname
             ' The handles are children of Panel1 while pictures are children of PictureBox1.
             ' Adding PictureBox1.Left/Top converts to Panel1 coordinates; the same conversion
@@ -450,11 +449,11 @@ Public Class Form1
         Dim newtext As Boolean = False
         Try
             Dim found As Boolean = False
-            Dim notfound As Integer = -1
+            Dim nrfound As Integer = -1
             If txtnr = -1 Then
-                For notfound = 0 To 23
-                    If txt(notfound).Visible = False Then
-                        txtnr = notfound
+                For nrfound = 0 To 23
+                    If txt(nrfound).Visible = False Then
+                        txtnr = nrfound
                         found = True
                         Exit For
                     End If
