@@ -479,7 +479,7 @@ Public Class Form1
 
                 ' The alignment index selects Near, Center or Far both in this preview and in
                 ' save.
-                frmtext.ComboBoxAlignment.SelectedIndex = text_align(Val(txtnr))
+                frmtext.ComboBoxAlignment.SelectedIndex = text_align(txtnr)
                 frmtext.Tag = txtnr
 
                 ' R+G+B ranges from 0 to 765. Above 638 (an average over about 212) the text is
@@ -492,13 +492,7 @@ Public Class Form1
                 End If
                 frmtext.ShowDialog()
                 ' A Tag of -1 after the dialog ends here without redrawing or selecting anything.
-                If frmtext.Tag = -1 Then
-                    If newtext = True Then
-                        Exit Sub
-                    Else
-                        Exit Sub
-                    End If
-                End If
+                If frmtext.Tag = -1 Then Exit Sub
                 ' The preview is built from text_descr after the dialog closes. Empty or
                 ' whitespace-only text creates no bitmap.
                 Dim text = text_descr(txtnr).Trim()
