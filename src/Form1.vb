@@ -591,10 +591,9 @@ Public Class Form1
                 ' A quarter turn swaps width and height, so the ratio is inverted and the box
                 ' swapped to match. A half turn keeps both.
                 pict_xyratio(currentpict) = 1 / pict_xyratio(currentpict)
-                Dim tmph As Object = pict(currentpict).Width
-                Dim tmpv As Object = pict(currentpict).Height
-                pict(currentpict).Width = tmpv
-                pict(currentpict).Height = tmph
+                Dim oldwidth As Integer = pict(currentpict).Width
+                pict(currentpict).Width = pict(currentpict).Height
+                pict(currentpict).Height = oldwidth
                 MoverHorizontal.Left = pict(currentpict).Left + pict(currentpict).Width + PictureBox1.Left
                 MoverHorizontal.Top = pict(currentpict).Top + (pict(currentpict).Height / 2) + PictureBox1.Top
                 MoverVertical.Left = pict(currentpict).Left + (pict(currentpict).Width / 2) + PictureBox1.Left
