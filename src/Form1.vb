@@ -991,18 +991,18 @@ Public Class Form1
     End Sub
 
     Public Sub redeye(ByVal rect As Rectangle)
-        Dim red, green, blue, total As Integer
+        Dim red, green, blue, alpha As Integer
         Dim c As Color
         Dim xvalue As Integer = pict(currentpict).Image.HorizontalResolution
         Dim yvalue As Integer = pict(currentpict).Image.VerticalResolution
-        Dim bmp As Bitmap
+        Dim bitpict As Bitmap
         ' Image pixels per displayed pixel. The selection is in display coordinates and is
         ' multiplied by this to address the bitmap. The width factor is used for both axes because
         ' resizing keeps the aspect ratio.
         Dim percresolution As Single = pict(currentpict).Image.Width / pict(currentpict).Width
         ' Only a selection of up to 100 image pixels each way is accepted, so the recoloring stays
         ' on a single eye.
-        If (rect.Width * percresolution > (100) Or rect.Height * percresolution > (100)) Then
+        If rect.Width * percresolution > 100 Or rect.Height * percresolution > 100 Then
             pict(currentpict).Cursor = Cursors.Hand
             Dim message As String = " Please outline only a SMALL rectangle of the red eye, one eye at one time.  Please select the option again. "
             MessageBox.Show(message, "Red Eye Removal", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1013,8 +1013,8 @@ Public Class Form1
         rect.Width += 1
         rect.Height += 1
         Dim threshold As Single = 1.55  'must be red by at least this much
-        Dim maxred As Integer
-        maxred = (rect.Height - 1) * percresolution
+        Dim eyeheight As Integer
+        eyeheight = (rect.Height - 1) * percresolution
         Dim valley(100) As Single
         Dim yvalleycounter As Integer = 0
         Dim yratio As Single
@@ -1022,9 +1022,9 @@ Public Class Form1
             ' GetPixel and SetPixel work on this 32-bit copy (for Mono, as in openimage), not on
             ' the loaded image. Setting the resolution before drawing makes DrawImage copy pixel
             ' for pixel, because it scales by dpi.
-            bmp = New Bitmap(pict(currentpict).Image.Width, pict(currentpict).Image.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
-            bmp.SetResolution(xvalue, yvalue)
-            Dim gr As Graphics = Graphics.FromImage(bmp)
+            bitpict = New Bitmap(pict(currentpict).Image.Width, pict(currentpict).Image.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
+            bitpict.SetResolution(xvalue, yvalue)
+            Dim gr As Graphics = Graphics.FromImage(bitpict)
             gr.Clear(Color.White)
             gr.DrawImage(pict(currentpict).Image, 0, 0)
             gr.Dispose()
@@ -1034,8 +1034,7 @@ Public Class Form1
                 ' about 80 at index 1, falling to 0 at index 50. Indices 50 to 99 mirror 0 to 49,
                 ' and the ends are then forced to 100.
                 Dim x As Single = (50 - Math.Sqrt(2500 - ((50 - i) * (50 - i))))
-                Dim yratio2 As Single = x / 50 * 100
-                valley(i) = yratio2
+                valley(i) = x / 50 * 100
             Next
             For yvalleycounter = 50 To 99 Step 1
                 valley(yvalleycounter) = valley(99 - yvalleycounter)
@@ -1049,20 +1048,20 @@ Public Class Form1
         End Try
 
         Try
-            For y As Integer = CInt(rect.Y * percresolution) To CInt(rect.Y * percresolution) + maxred
-                ' The maxred + 1 rows are turned into an index 0 to 100 into valley. The top and
+            For y As Integer = CInt(rect.Y * percresolution) To CInt(rect.Y * percresolution) + eyeheight
+                ' The eyeheight + 1 rows are turned into an index 0 to 100 into valley. The top and
                 ' bottom rows get a large inset and the middle rows almost none, so the area that
                 ' is recolored is roughly round instead of the full rectangle.
-                yratio = yvalleycounter / maxred * 100
+                yratio = yvalleycounter / eyeheight * 100
                 yvalleycounter += 1
-                ' Example: maxred 90 at the top row gives 90 * 100 / 150 = 60, capped at half the
+                ' Example: eyeheight 90 at the top row gives 90 * 100 / 150 = 60, capped at half the
                 ' width. In the middle row valley is near 0, so the whole width is processed.
-                Dim maxdistance As Single = (maxred * valley(yratio)) / 150
+                Dim maxdistance As Single = (eyeheight * valley(yratio)) / 150
                 If maxdistance > (rect.Width * percresolution) / 2 Then
                     maxdistance = (rect.Width * percresolution) / 2
                 End If
                 For x As Integer = rect.X * percresolution + maxdistance To ((rect.X + rect.Width - 1) * percresolution) - maxdistance
-                    c = bmp.GetPixel(x, y)
+                    c = bitpict.GetPixel(x, y)
                     red = c.R
                     green = c.G
                     blue = c.B
@@ -1076,18 +1075,18 @@ Public Class Form1
                             redrange = red - blue
                         End If
                         If redrange > 0 Then
-                            total = 255 - ((red + green + blue) / 3)
+                            alpha = 255 - ((red + green + blue) / 3)
                             ' Red is lowered to the green value. Example: R200 G100 B80 becomes
                             ' R100. The first argument is 255 minus the average brightness, here
                             ' 128.
-                            c = Color.FromArgb(total, red - redrange, green, blue)
-                            bmp.SetPixel(x, y, c)
+                            c = Color.FromArgb(alpha, red - redrange, green, blue)
+                            bitpict.SetPixel(x, y, c)
                         End If
                     End If
                 Next
             Next
             pict(currentpict).Image = Nothing
-            pict(currentpict).Image = bmp
+            pict(currentpict).Image = bitpict
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error removing red eye.  Please try again.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
