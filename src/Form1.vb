@@ -742,8 +742,8 @@ Public Class Form1
         Try
             Dim bitpict As System.Drawing.Bitmap
             Dim gr As Graphics
-            Dim xvalue As Integer = pict(currentpict).Image.HorizontalResolution
-            Dim yvalue As Integer = pict(currentpict).Image.VerticalResolution
+            Dim xdpi As Integer = pict(currentpict).Image.HorizontalResolution
+            Dim ydpi As Integer = pict(currentpict).Image.VerticalResolution
             ' Display coordinates are scaled to image pixels. Example: a 3000-pixel-wide image
             ' shown at 750 gives factor 4, so a selection at x 100, 50 wide, reads source x 400,
             ' 200 wide.
@@ -753,7 +753,7 @@ Public Class Form1
             rect.Height = rect.Height * pict(currentpict).Image.Height / pict(currentpict).Height
             ' 32 bits for Mono, as in openimage.
             bitpict = New Bitmap(rect.Width, rect.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
-            bitpict.SetResolution(xvalue, yvalue)
+            bitpict.SetResolution(xdpi, ydpi)
             gr = Graphics.FromImage(bitpict)
             gr.Clear(Color.White)
             Dim cropped As New Rectangle(0, 0, rect.Width, rect.Height)
@@ -791,13 +791,13 @@ Public Class Form1
             Dim bitpict As System.Drawing.Bitmap
             Dim gr As Graphics
             Dim dstRect, srcrect As Rectangle
-            Dim xvalue As Integer = pict(currentpict).Image.HorizontalResolution
-            Dim yvalue As Integer = pict(currentpict).Image.VerticalResolution
+            Dim xdpi As Integer = pict(currentpict).Image.HorizontalResolution
+            Dim ydpi As Integer = pict(currentpict).Image.VerticalResolution
             Dim bp As New System.Drawing.Drawing2D.GraphicsPath()
             ' The copy keeps the original size. It is cleared to white and the image is drawn back
             ' through an elliptical clip, so only the corners become white.
             bitpict = New Bitmap(pict(currentpict).Image)
-            bitpict.SetResolution(xvalue, yvalue)
+            bitpict.SetResolution(xdpi, ydpi)
             gr = Graphics.FromImage(bitpict)
             gr.Clear(Color.White)
             srcrect = New Rectangle(0, 0, bitpict.Width, bitpict.Height)
@@ -993,8 +993,8 @@ Public Class Form1
     Public Sub redeye(ByVal rect As Rectangle)
         Dim red, green, blue, alpha As Integer
         Dim c As Color
-        Dim xvalue As Integer = pict(currentpict).Image.HorizontalResolution
-        Dim yvalue As Integer = pict(currentpict).Image.VerticalResolution
+        Dim xdpi As Integer = pict(currentpict).Image.HorizontalResolution
+        Dim ydpi As Integer = pict(currentpict).Image.VerticalResolution
         Dim bitpict As Bitmap
         ' Image pixels per displayed pixel. The selection is in display coordinates and is
         ' multiplied by this to address the bitmap. The width factor is used for both axes because
@@ -1023,7 +1023,7 @@ Public Class Form1
             ' the loaded image. Setting the resolution before drawing makes DrawImage copy pixel
             ' for pixel, because it scales by dpi.
             bitpict = New Bitmap(pict(currentpict).Image.Width, pict(currentpict).Image.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
-            bitpict.SetResolution(xvalue, yvalue)
+            bitpict.SetResolution(xdpi, ydpi)
             Dim gr As Graphics = Graphics.FromImage(bitpict)
             gr.Clear(Color.White)
             gr.DrawImage(pict(currentpict).Image, 0, 0)
@@ -1132,11 +1132,11 @@ Public Class Form1
 
             Dim bitpict As System.Drawing.Bitmap
             Dim gr As Graphics
-            Dim xvalue As Integer = pict(currentpict).Image.HorizontalResolution
-            Dim yvalue As Integer = pict(currentpict).Image.VerticalResolution
+            Dim xdpi As Integer = pict(currentpict).Image.HorizontalResolution
+            Dim ydpi As Integer = pict(currentpict).Image.VerticalResolution
             Dim bp As New System.Drawing.Drawing2D.GraphicsPath()
             bitpict = New Bitmap(pict(currentpict).Image)
-            bitpict.SetResolution(xvalue, yvalue)
+            bitpict.SetResolution(xdpi, ydpi)
             gr = Graphics.FromImage(bitpict)
             Dim colorselection As Color
             Select Case frmframe.ComboBoxColor.SelectedIndex
@@ -1161,7 +1161,7 @@ Public Class Form1
             End Select
             ' Frame width in image pixels for 2, 4 or 6 hundredths of an inch, so it looks the
             ' same at any dpi. Example: Thin at 300 dpi gives 6.
-            Dim thickness As Integer = (thick * xvalue) / 100
+            Dim thickness As Integer = (thick * xdpi) / 100
             Dim drawpen As New Pen(colorselection, thickness * 2)
             ' The pen is twice the inset and centered on the inset rectangle, so it covers a band
             ' from the image edge to 2 x thickness inward. The image size does not grow.
