@@ -793,7 +793,7 @@ Public Class Form1
             Dim dstRect, srcrect As Rectangle
             Dim xdpi As Integer = pict(currentpict).Image.HorizontalResolution
             Dim ydpi As Integer = pict(currentpict).Image.VerticalResolution
-            Dim bp As New System.Drawing.Drawing2D.GraphicsPath()
+            Dim ellipsepath As New System.Drawing.Drawing2D.GraphicsPath()
             ' The copy keeps the original size. It is cleared to white and the image is drawn back
             ' through an elliptical clip, so only the corners become white.
             bitpict = New Bitmap(pict(currentpict).Image)
@@ -802,8 +802,8 @@ Public Class Form1
             gr.Clear(Color.White)
             srcrect = New Rectangle(0, 0, bitpict.Width, bitpict.Height)
             dstRect = New Rectangle(0, 0, bitpict.Width, bitpict.Height)
-            bp.AddEllipse(srcrect)
-            gr.SetClip(bp)
+            ellipsepath.AddEllipse(srcrect)
+            gr.SetClip(ellipsepath)
             gr.DrawImage(pict(currentpict).Image, dstRect, srcrect, GraphicsUnit.Pixel)
             pict(currentpict).Image = Nothing
             pict(currentpict).Image = bitpict
@@ -1134,7 +1134,6 @@ Public Class Form1
             Dim gr As Graphics
             Dim xdpi As Integer = pict(currentpict).Image.HorizontalResolution
             Dim ydpi As Integer = pict(currentpict).Image.VerticalResolution
-            Dim bp As New System.Drawing.Drawing2D.GraphicsPath()
             bitpict = New Bitmap(pict(currentpict).Image)
             bitpict.SetResolution(xdpi, ydpi)
             gr = Graphics.FromImage(bitpict)
@@ -1170,7 +1169,6 @@ Public Class Form1
             ' Frames wider than 7 pixels get a 1-pixel gray line along the middle of the band.
             If thickness > 7 Then
                 drawpen = New Pen(Color.Gray, 1)
-                thickness = 1
                 gr.DrawRectangle(drawpen, destRect)
             End If
             pict(currentpict).Image = Nothing
