@@ -849,7 +849,7 @@ Public Class Form1
             Else
                 Exit Sub
             End If
-            Const multiply As Integer = 3  'scale up image for better resultion
+            Const multiply As Integer = 3  'scale up image for better resolution
             dostacking()
             Application.DoEvents()
             ' The page is shown at 100 pixels per inch and saved at 300. Letter 800 x 1050 becomes

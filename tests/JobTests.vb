@@ -1,6 +1,6 @@
 ''' <summary>
-''' One test a job of ../shared/JOBS.md, each driving Form1 through its own buttons, menus and
-''' mouse handlers.
+''' One test for each job the program offers, each driving Form1 through its own buttons,
+''' menus and mouse handlers.
 ''' </summary>
 Public Class JobTests
 
