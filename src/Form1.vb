@@ -180,7 +180,6 @@ Public Class Form1
     ''' </summary>
     Dim stackcounter As Integer = 100000
     Dim redeye_on As Boolean = True
-    Dim redeyemessage As Boolean = False
     Dim applicationname As String = ""
     Private Sub PictureBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
         Try
